@@ -1,4 +1,4 @@
-<%@ Page EnableViewStateMac="true" ViewStateEncryptionMode="Always" Language="VB" AutoEventWireup="false" CodeFile="reportloading.aspx.vb" Inherits="reportloading" EnableSessionState="True"  %>
+<%@ Page EnableViewStateMac="true" ViewStateEncryptionMode="Always" Language="VB" AutoEventWireup="false" CodeBehind="reportloading.aspx.vb" Inherits="reportloading" EnableSessionState="True"  %>
 
 <%@ Register assembly="Telerik.Web.UI" namespace="Telerik.Web.UI" tagprefix="telerik" %>
 <%@ Register Assembly="System.Web.Extensions, Version=4.0.0.0, Culture=neutral, PublicKeyToken=31BF3856AD364E35" Namespace="System.Web.UI" TagPrefix="asp" %>
