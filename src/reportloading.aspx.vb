@@ -16,9 +16,7 @@ Public Class reportloading
         ' A missing ReportRunning session value also compares equal to False, so the window
         ' closes.
         If Session("ReportRunning") = False Then
-            Dim jscript As String = "Close_Window();"
-
-            ScriptManager.RegisterStartupScript(Me, Me.GetType(), "CloseWindow", jscript.ToString(), True)
+            ScriptManager.RegisterStartupScript(Me, Me.GetType(), "CloseWindow", "Close_Window();", True)
 
         End If
     End Sub
